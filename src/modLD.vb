@@ -175,6 +175,23 @@ Module modLD
         動画
         画像
     End Enum
+    ''' <summary>
+    ''' Commands in the order of frmSET.cmbCMD, clsPAD.enmPAD and frmLD.imlHNT.
+    ''' </summary>
+    Public Enum ENM_COMMAND
+        to_LEFT
+        to_UP
+        to_RIGHT
+        to_DOWN
+        to_LEFTUP
+        to_RIGHTUP
+        to_LEFTDOWN
+        to_RIGHTDOWN
+        to_BTN1
+        to_BTN2
+        to_BTN3
+        to_TARGET
+    End Enum
 #End Region
 
 #Region "【構造】"
