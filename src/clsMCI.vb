@@ -120,6 +120,8 @@ Public Class clsMCI
         ctrMOV = CType(objWRK, Control)             '描画ウインドウを設定
         strMOV = strMOVN
         strBGM = strBGMN
+        ' An alias that is still open cannot be opened again, so a file opened before is closed.
+        CloseFile()
         Cursor.Current = Cursors.WaitCursor         'ＢＧＭを設定
         ' Quotes keep a path with spaces as one MCI token.
         SendString("open " + Chr(34) & strMUSIC & Chr(34) & "  alias " & strBGM)
