@@ -12,7 +12,7 @@ Public Class frmLD
         ''' Structure arrays start as Nothing; this must run before bolINP is used.
         ''' </summary>
         Sub INIT()
-            ReDim bolINP(ENM_COMMAND.to_BTN3)
+            ReDim bolINP(ENM_COMMAND.to_TARGET)
         End Sub
     End Structure
     Private Structure DEFINF
@@ -26,7 +26,8 @@ Public Class frmLD
         Dim strSAV(,) As String
     End Structure
     ''' <summary>
-    ''' decTO -1 means no time limit; strSCN1 is taken on success, strSCN2 on a miss.
+    ''' decTO -1 means no time limit; strSCN1 is taken on success, strSCN2 on a miss; rctPOS is
+    ''' the area that a click answers a 射撃 command in.
     ''' </summary>
     Private Structure INPINF
         Dim decFR As Decimal
@@ -34,6 +35,7 @@ Public Class frmLD
         Dim strSCN1 As String
         Dim strSCN2 As String
         Dim intCMD As Integer
+        Dim rctPOS As Rectangle
     End Structure
     Private Structure JMPINF
         Dim decFR As Decimal
@@ -125,6 +127,17 @@ Public Class frmLD
     Public Sub frmLD_MouseClick(ByVal sender As Object, _
                                 ByVal e As MouseEventArgs) _
                                 Handles MyBase.MouseClick
+        Dim typINP As INPINF
+
+        ' With マウスで操作 on, a click inside the area of a pending 射撃 command answers it as a
+        ' key answers the other commands.
+        If typINF.bolMOS = False Or colINP Is Nothing Then Exit Sub
+        For Each typINP In colINP
+            If typINP.intCMD = ENM_COMMAND.to_TARGET And typINP.decFR <= objMCI.POSITION And _
+                    typINP.rctPOS.Contains(e.Location) Then
+                typPAD.bolINP(ENM_COMMAND.to_TARGET) = True
+            End If
+        Next
     End Sub
 
     Private Sub frmLD_Load(ByVal sender As Object, ByVal e As System.EventArgs) _
@@ -205,7 +218,7 @@ Public Class frmLD
             If strFLN <> "" Then
                 ' Blanking the last piece keeps the trailing backslash: "C:\a\b.ini" becomes
                 ' "C:\a\". strPTH is reused to find hint pictures.
-                strPCS = Split(strFLN, "\")
+                strPCS = Split(Replace(strFLN, "/", "\"), "\")
                 strPCS(UBound(strPCS)) = ""
                 strPTH = Join(strPCS, "\")
                 bolFLE = CHK_PATH(strPTH + strNAM)
@@ -334,7 +347,7 @@ Public Class frmLD
         ' Clearing pad state keeps a press from the previous scene from answering the first
         ' command of the new one.
         typPAD.intTIM = 0
-        For intIDX = 0 To ENM_COMMAND.to_BTN3
+        For intIDX = 0 To ENM_COMMAND.to_TARGET
             typPAD.bolINP(intIDX) = False
         Next
         シーン移動詳細(intSCN)
@@ -402,6 +415,7 @@ Public Class frmLD
                     End With
                     With typINP
                         .intCMD = typEVT.intCMD
+                        .rctPOS = New Rectangle(typEVT.intLFT, typEVT.intTOP, typEVT.intWID, typEVT.intHIG)
                         .decFR = typEVT.decKEY
                         ' 20 means the command stays open until answered.
                         If typEVT.intTIM = 20 Then
@@ -444,7 +458,7 @@ Public Class frmLD
                 Case Else
                     Exit Sub
             End Select
-            If typPIC.bolVIS = False Then Exit Sub
+            If typPIC.bolVIS = False Then Continue For
             With typPIC
                 .intLFT = typEVT.intLFT
                 .intTOP = typEVT.intTOP
@@ -514,18 +528,17 @@ Public Class frmLD
         If typPAD.intTIM > Environment.TickCount Then
             Exit Sub
         End If
-        If typPAD.objPAD.GetINFO() = True Then
-            For intIDX = 0 To ENM_COMMAND.to_BTN3
-                typPAD.bolINP(intIDX) = typPAD.objPAD(intIDX)
-            Next
-        End If
+        ' Without a pad GetINFO leaves every pad input off, so a released key does not stay on.
+        typPAD.objPAD.GetINFO()
+        For intIDX = 0 To ENM_COMMAND.to_BTN3
+            typPAD.bolINP(intIDX) = typPAD.objPAD(intIDX)
+        Next
         typKEY.bolINP(ENM_COMMAND.to_LEFTUP) = typKEY.bolINP(ENM_COMMAND.to_LEFT) And typKEY.bolINP(ENM_COMMAND.to_UP)
         typKEY.bolINP(ENM_COMMAND.to_RIGHTUP) = typKEY.bolINP(ENM_COMMAND.to_RIGHT) And typKEY.bolINP(ENM_COMMAND.to_UP)
         typKEY.bolINP(ENM_COMMAND.to_LEFTDOWN) = typKEY.bolINP(ENM_COMMAND.to_LEFT) And typKEY.bolINP(ENM_COMMAND.to_DOWN)
         typKEY.bolINP(ENM_COMMAND.to_RIGHTDOWN) = typKEY.bolINP(ENM_COMMAND.to_RIGHT) And typKEY.bolINP(ENM_COMMAND.to_DOWN)
         For intIDX = 0 To ENM_COMMAND.to_BTN3
-            ' Pad and keyboard are merged; when GetINFO returns False the previous pad values stay
-            ' and keyboard state is added on top.
+            ' Pad and keyboard are merged.
             typPAD.bolINP(intIDX) = typPAD.bolINP(intIDX) Or typKEY.bolINP(intIDX)
             If typPAD.bolINP(intIDX) = True Then
                 typPAD.intTIM = Environment.TickCount + 1000

@@ -119,9 +119,9 @@ Module modLD
         '------------------------------------------------------------------------------------------
         Dim strFLE As String()
 
-        ' Only backslash separates, so "C:\a\b.dat" gives "b.dat". A path with no backslash comes
-        ' back whole, and a trailing backslash gives "".
-        strFLE = Split(strPTH, "\")
+        ' A backslash or a slash separates, so "C:\a\b.dat" and "/a/b.dat" give "b.dat". A path with
+        ' neither comes back whole, and a trailing separator gives "".
+        strFLE = Split(Replace(strPTH, "/", "\"), "\")
 
         Return strFLE(UBound(strFLE))
     End Function
