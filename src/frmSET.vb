@@ -107,9 +107,11 @@ Public Class frmSET
         End If
     End Sub
     Private Sub frmSET_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+        ' The close box only hides the editor, which keeps its data for the next 設定.
         If Me.Visible Then
             Me.Hide()
             e.Cancel = True
+            Exit Sub
         End If
         colSCN = Nothing
     End Sub
@@ -206,6 +208,7 @@ Public Class frmSET
         strKEY = lstSAV.Items(intROW).SubItems(1).Text
         If colSCN.Contains(strKEY) Then colSCN.Remove(strKEY)
         lstSAV.Items.RemoveAt(intROW)
+        リスト更新()
     End Sub
     Private Sub リスト更新()
         Dim strVAL As String
@@ -490,7 +493,7 @@ Public Class frmSET
         ElseIf index.intTYP = 3 Then
             rdoEVT3.Checked = True
             txtPIC.Text = index.strPIC
-            cmbTIM2.SelectedIndex = index.intCMD
+            cmbTIM2.SelectedIndex = index.intTIM
             picPOS.ImageLocation = txtPIC.Text
             picPOS.Left = (index.intLFT + picEVT.Left)
             picPOS.Top = (index.intTOP + picEVT.Top)
@@ -627,6 +630,7 @@ Public Class frmSET
                 lstSAV.Items(intROW).SubItems.Add(strVAL(2))
                 lstSAV.Items(intROW).SubItems.Add(strVAL(3))
                 lstSAV.Items(intROW).SubItems.Add("")
+                cmbOVR.Items.Add(strVAL(1))
             ElseIf intTYP = 3 Then
                 If colSCN.Contains(strVAL(1)) Then
                     colACT = colSCN.Item(strVAL(1))
@@ -637,7 +641,6 @@ Public Class frmSET
                     colACT = New Hashtable
                     colACT.Add(strVAL(2), strVAL(3))
                     colSCN.Add(strVAL(1), colACT)
-                    cmbOVR.Items.Add(strVAL(1))
                 End If
             End If
         Next
