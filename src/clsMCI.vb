@@ -132,7 +132,8 @@ Public Class clsMCI
         SendString("window " & strMOV & " handle " & ctrMOV.Handle.ToString() & " wait")
         SendString("where " & strMOV & " source", strBUF)
         ' The reply is "left top width height", so items 2 and 3 are the source width and height.
-        strGET = Split(strBUF, " ")
+        ' It is trimmed, as a failed command leaves the buffer's spaces in it.
+        strGET = Split(Trim(strBUF), " ")
         If UBound(strGET) < 3 Then
             ' A size of 1x1 keeps Resize from dividing by zero when the reply is short.
             typINF.lngX = 1
