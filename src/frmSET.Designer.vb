@@ -247,6 +247,7 @@ Partial Class frmSET
         Me.picPOS.TabIndex = 113
         Me.picPOS.TabStop = False
         Me.picPOS.Visible = False
+        Me.picPOS.WaitOnLoad = True
         '
         'lblSCN
         '

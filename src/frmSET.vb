@@ -554,7 +554,10 @@ Public Class frmSET
     Private Sub tsm開く_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsm開く.Click
         Dim strFLE As String = ""
         If Not (FILE_DLG(enmファイル.設定, True, strFLE)) Then Exit Sub
-        If Me.設定読込(strFLE) Then Me.MOV_OPEN(strFLE)
+        If Not (Me.設定読込(strFLE)) Then Exit Sub
+        ' The list is computed again once the movie's length is known, for the last scene's end.
+        Me.MOV_OPEN(strFLE)
+        リスト更新()
     End Sub
     Private Sub tsm新規保存_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsm保存.Click
         Dim strFLE As String = ""
