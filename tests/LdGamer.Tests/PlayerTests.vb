@@ -193,14 +193,16 @@ Public Class PlayerTests
 
     <Fact>
     Public Sub AClickInsideAPendingTargetAnswersItInMouseMode()
-        Const TARGET = "start@100@2,11,False,20,win,,100|100|50|50,"
-        Dim frm = Start("False@0@True@3", TARGET)
+        ' With the mouse off a click does nothing, and the target not hit in time is a miss.
+        Dim frm = Start("False@2@True@3", "start@100@2,11,False,0,win,lose,100|100|50|50,")
         Pump(200)
         frm.frmLD_MouseClick(frm, New MouseEventArgs(MouseButtons.Left, 1, 120, 120, 0))
-        Pump(300)
+        Pump(200)
         Assert.Equal("start", Scene(frm))
+        Pump(600)
+        Assert.Equal("lose", Scene(frm))
 
-        frm = Start("True@0@True@3", TARGET)
+        frm = Start("True@0@True@3", "start@100@2,11,False,20,win,,100|100|50|50,")
         Pump(200)
         frm.frmLD_MouseClick(frm, New MouseEventArgs(MouseButtons.Left, 1, 10, 10, 0))
         Pump(300)
