@@ -72,8 +72,9 @@ Public Class clsMCI
             Dim strBUF As String = ""
 
             ' Position is read from the movie alias only and taken as the position of both.
+            ' Val reads the number up to the reply's NUL, which a strict conversion rejects.
             SendString("status " & strMOV & " position", strBUF)
-            Return CDec(strBUF)
+            Return Val(strBUF)
         End Get
         Set(ByVal Value As Decimal)           'ポジション設定
             ' Seeks outside 0..MAX are ignored without notice; all times are in milliseconds.
@@ -163,8 +164,8 @@ Public Class clsMCI
         If bolOPN = False Then Exit Sub             'ファイルオープン済み？
         ctrWRK = ctrMOV                     'コントロール
         ' Example: a 800x480 control and a 320x240 movie give 640x480 at left 80, top 0, stretch
-        ' 2.
-        If ctrWRK.Width > ctrWRK.Height Then
+        ' 2. The height is the base when the control is wider than the movie for its height.
+        If ctrWRK.Width * typINF.lngY > ctrWRK.Height * typINF.lngX Then
             '縦が基準
             sngASP = typINF.lngX / typINF.lngY
             uSIZ.lngY = ctrWRK.Height

@@ -210,17 +210,16 @@ Public Class frmLD
         If frmSET.設定読込(strFLN) = False Then Exit Sub
         ' The timer is off while lists are rebuilt so no tick runs on a half-loaded setup.
         timCHK.Enabled = False
-        strPTH = ""
+        ' Blanking the last piece keeps the trailing backslash: "C:\a\b.ini" becomes "C:\a\".
+        ' strPTH is reused to find hint pictures, wherever the movie is found.
+        strPCS = Split(Replace(strFLN, "/", "\"), "\")
+        strPCS(UBound(strPCS)) = ""
+        strPTH = Join(strPCS, "\")
         ' The movie path is tried as written, then in the setting file's folder, then under strパス.
         bolFLE = CHK_PATH(frmSET.txtFLE.Text)
         If bolFLE = False Then
             strNAM = GET_FILENM(frmSET.txtFLE.Text)
             If strFLN <> "" Then
-                ' Blanking the last piece keeps the trailing backslash: "C:\a\b.ini" becomes
-                ' "C:\a\". strPTH is reused to find hint pictures.
-                strPCS = Split(Replace(strFLN, "/", "\"), "\")
-                strPCS(UBound(strPCS)) = ""
-                strPTH = Join(strPCS, "\")
                 bolFLE = CHK_PATH(strPTH + strNAM)
                 If bolFLE = True Then
                     frmSET.txtFLE.Text = strPTH + strNAM
@@ -446,15 +445,20 @@ Public Class frmLD
                             strFLN = strパス + "\" + strFLN
                         End If
                     End If
+                    ' Read only, so a read-only file opens; the copy keeps the picture once the
+                    ' stream is closed, and the stream is closed when the picture fails too.
                     fs = New FileStream( _
-                            strFLN, FileMode.Open)
-                    With typPIC
-                        .imgPIC = Image.FromStream(fs)
-                        .intWID = typEVT.intWID
-                        .intHIG = typEVT.intHIG
-                        .bolVIS = True
-                    End With
-                    fs.Close()
+                            strFLN, FileMode.Open, FileAccess.Read)
+                    Try
+                        With typPIC
+                            .imgPIC = New Bitmap(Image.FromStream(fs))
+                            .intWID = typEVT.intWID
+                            .intHIG = typEVT.intHIG
+                            .bolVIS = True
+                        End With
+                    Finally
+                        fs.Close()
+                    End Try
                 Case Else
                     Exit Sub
             End Select

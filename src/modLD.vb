@@ -18,7 +18,7 @@ Module modLD
         '------------------------------------------------------------------------------------------
         'テキスト読込
         '------------------------------------------------------------------------------------------
-        Dim stmIN As StreamReader
+        Dim stmIN As StreamReader = Nothing
         Dim ex As Exception
 
         ' A missing file returns False and leaves strBUF unchanged.
@@ -33,6 +33,8 @@ Module modLD
             Return True
 
         Catch ex
+            ' The reader is closed so the file is not left open.
+            If stmIN IsNot Nothing Then stmIN.Close()
             Return False
 
         End Try
@@ -41,7 +43,7 @@ Module modLD
         '------------------------------------------------------------------------------------------
         'テキスト書込
         '------------------------------------------------------------------------------------------
-        Dim stmOUT As StreamWriter
+        Dim stmOUT As StreamWriter = Nothing
         Dim ex As Exception
 
         Try
@@ -53,6 +55,11 @@ Module modLD
             Return True
 
         Catch ex
+            ' The writer is closed so the file is not left locked; its last flush may fail again.
+            Try
+                If stmOUT IsNot Nothing Then stmOUT.Close()
+            Catch
+            End Try
             Return False
 
         End Try

@@ -133,17 +133,13 @@ static long word_value(char tok[MAX_TOKEN][512], int n, const char *key)
     return -1;
 }
 
-/* Writes the reply padded with spaces to the buffer's full length: Mono hands the whole buffer
- * back as the string, so a NUL inside it would stay there. */
+/* Writes the reply NUL-terminated, as MCI does, and leaves the rest of the buffer as it was:
+ * Mono hands the whole buffer back as the string, NUL and padding included. */
 static void reply(char *ret, unsigned len, const char *text)
 {
-    unsigned i = 0;
     if (ret == NULL || len == 0)
         return;
-    for (; text[i] && i < len; i++)
-        ret[i] = text[i];
-    for (; i < len; i++)
-        ret[i] = ' ';
+    snprintf(ret, len, "%s", text);
 }
 
 int mciSendStringA(const char *command, char *ret, unsigned retlen, void *callback)

@@ -95,6 +95,7 @@ Public Class EditorTests
         SelectRow(frm, 1)
         Handle(frm, "btnDEL_Click")
         Assert.Equal({"シーン2@0-30000"}, Rows(frm))
+        Assert.Equal({"シーン2"}, frm.lstOK.Items.Cast(Of String))
         Assert.False(frm.SCENE.ContainsKey("c"))
         frm.lstSAV.Items(0).Selected = False
         Assert.Equal({"一覧が選択されていません"}, Messages(Sub() Handle(frm, "btnMOD_Click")))

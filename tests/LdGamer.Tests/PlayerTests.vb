@@ -8,7 +8,7 @@ Public Class PlayerTests
     ''' <summary>Options are "mouse@lives index@hints@game-over index"; index 1 is two lives, 3 is "over".</summary>
     Private Function Start(ByVal strOPT As String, ParamArray strEVT As String()) As LdGamer.frmLD
         Fresh()
-        strDIR = NewFolder()
+        If strDIR Is Nothing Then strDIR = NewFolder()
         WriteAvi(Path.Combine(strDIR, "movie.avi"), 30000)
         WriteSetting(Path.Combine(strDIR, "game.dat"), Path.Combine(strDIR, "movie.avi"), strOPT, _
                      {"start@0", "win@10000", "lose@20000", "over@25000"}, strEVT)
@@ -96,15 +96,22 @@ Public Class PlayerTests
         Using bmp As New Bitmap(7, 8)
             bmp.Save(Path.Combine(strEXE, strNAM))
         End Using
+        ' Another is found beside the setting file, though the movie's path is good as written.
+        strDIR = NewFolder()
+        Using bmp As New Bitmap(3, 3)
+            bmp.Save(Path.Combine(strDIR, "beside.png"))
+        End Using
         Try
             Dim frm = Start("False@0@True@3", "start@100@2,2,False,20,win,,50|60|70|80,", _
-                            "start@101@3,0,False,0,,,5|6|7|8,C:\elsewhere\" & strNAM)
+                            "start@101@3,0,False,0,,,5|6|7|8,C:\elsewhere\" & strNAM, _
+                            "start@102@3,0,False,0,,,9|9|3|3,C:\elsewhere\beside.png")
             Pump(300)
             Dim colPIC = CType(GetField(frm, "colPIC"), ArrayList)
             Dim colPOS = colPIC.Cast(Of Object).Select(Function(p) GetField(p, "intLFT") & "," & GetField(p, "intTOP") & "," & GetField(p, "intWID")).ToList()
-            Assert.Equal(2, colPOS.Count)
+            Assert.Equal(3, colPOS.Count)
             Assert.Contains("50,60,32", colPOS)
             Assert.Contains("5,6,7", colPOS)
+            Assert.Contains("9,9,3", colPOS)
             ' The picture's 0.5 seconds run out; the hint with ∞ stays.
             Pump(700)
             Assert.Single(CType(GetField(frm, "colPIC"), ArrayList))

@@ -15,6 +15,14 @@ Public Class StubTests
         Assert.Equal(2D, objMCI.STRETCH)
         Assert.Equal(80, objMCI.LEFT)
         Assert.Equal(0, objMCI.TOP)
+        ' A movie wider than the control for its height fits its width: 320x180 in 400x300 gives
+        ' 400x225, centred down.
+        WriteAvi(strFLE, 5000, 320, 180)
+        picWRK.Size = New Size(400, 300)
+        objMCI.OpenFile(picWRK, "T1", "B1")
+        Assert.Equal(1.25D, objMCI.STRETCH)
+        Assert.Equal(0, objMCI.LEFT)
+        Assert.Equal(38, objMCI.TOP)
         objMCI.CloseFile()
     End Sub
 
