@@ -201,8 +201,8 @@ Public Class frmLD
         Dim bolFLE As Boolean
         Dim intIDX As Integer
         Dim intIDY As Integer
-        Dim hash1 As Hashtable
-        Dim hash2 As Hashtable
+        Dim colACT As Hashtable
+        Dim colSCN As Hashtable
         Dim strKEY As String
         Dim strPCS() As String
 
@@ -232,7 +232,7 @@ Public Class frmLD
                 End If
             End If
         End If
-        hash2 = frmSET.SCENE
+        colSCN = frmSET.SCENE
         typINF.bolMOS = frmSET.chkMOS.Checked
         typINF.bolVIW = frmSET.chkVIW.Checked
         typINF.intZAN = Val(frmSET.cmbZAN.Text)
@@ -253,16 +253,16 @@ Public Class frmLD
         For intIDX = 0 To typINF.intROW
             colEVT(intIDX) = New ArrayList
             strKEY = typINF.strSAV(intIDX, 1)
-            If hash2.Contains(strKEY) = True Then
-                hash1 = hash2(strKEY)
+            If colSCN.Contains(strKEY) = True Then
+                colACT = colSCN(strKEY)
             Else
-                hash1 = Nothing
+                colACT = Nothing
             End If
-            If hash1 IsNot Nothing Then
-                For intIDY = 0 To hash1.Count - 1
+            If colACT IsNot Nothing Then
+                For intIDY = 0 To colACT.Count - 1
                     Call colEVT_ADD( _
                         colEVT(intIDX), _
-                        イベント取得(hash1, hash1.Keys(intIDY)))
+                        イベント取得(colACT, colACT.Keys(intIDY)))
                 Next
             End If
         Next intIDX

@@ -473,32 +473,32 @@ Public Class frmSET
         If Not colSCN.Contains(lblSCN.Text) Then Exit Sub
         Dim colACT As Hashtable = colSCN.Item(lblSCN.Text)
         If Not colACT.Contains(cmbEVT.Text) Then Exit Sub
-        Dim index As modLD.EVTINF = イベント取得(colACT, cmbEVT.Text)
-        If index.intTYP = 1 Then
+        Dim typEVT As EVTINF = イベント取得(colACT, cmbEVT.Text)
+        If typEVT.intTYP = 1 Then
             rdoEVT1.Checked = True
-            SetList(lstSCN, index.colSCN1)
-        ElseIf index.intTYP = 2 Then
+            SetList(lstSCN, typEVT.colSCN1)
+        ElseIf typEVT.intTYP = 2 Then
             rdoEVT2.Checked = True
-            cmbCMD.SelectedIndex = index.intCMD
-            chkCMD.Checked = index.bolCMD
-            cmbTIM1.SelectedIndex = index.intTIM
-            chkOK.Checked = (index.colSCN1.Count > 0)
-            chkNG.Checked = (index.colSCN2.Count > 0)
-            SetList(lstOK, index.colSCN1)
-            SetList(lstNG, index.colSCN2)
-            picPOS.Left = (index.intLFT + picEVT.Left)
-            picPOS.Top = (index.intTOP + picEVT.Top)
-            picPOS.Width = index.intWID
-            picPOS.Height = index.intHIG
-        ElseIf index.intTYP = 3 Then
+            cmbCMD.SelectedIndex = typEVT.intCMD
+            chkCMD.Checked = typEVT.bolCMD
+            cmbTIM1.SelectedIndex = typEVT.intTIM
+            chkOK.Checked = (typEVT.colSCN1.Count > 0)
+            chkNG.Checked = (typEVT.colSCN2.Count > 0)
+            SetList(lstOK, typEVT.colSCN1)
+            SetList(lstNG, typEVT.colSCN2)
+            picPOS.Left = (typEVT.intLFT + picEVT.Left)
+            picPOS.Top = (typEVT.intTOP + picEVT.Top)
+            picPOS.Width = typEVT.intWID
+            picPOS.Height = typEVT.intHIG
+        ElseIf typEVT.intTYP = 3 Then
             rdoEVT3.Checked = True
-            txtPIC.Text = index.strPIC
-            cmbTIM2.SelectedIndex = index.intTIM
+            txtPIC.Text = typEVT.strPIC
+            cmbTIM2.SelectedIndex = typEVT.intTIM
             picPOS.ImageLocation = txtPIC.Text
-            picPOS.Left = (index.intLFT + picEVT.Left)
-            picPOS.Top = (index.intTOP + picEVT.Top)
-            picPOS.Width = index.intWID
-            picPOS.Height = index.intHIG
+            picPOS.Left = (typEVT.intLFT + picEVT.Left)
+            picPOS.Top = (typEVT.intTOP + picEVT.Top)
+            picPOS.Width = typEVT.intWID
+            picPOS.Height = typEVT.intHIG
         End If
         If (Val(cmbEVT.Text) >= trkEVT.Minimum) And (Val(cmbEVT.Text) <= trkEVT.Maximum) Then
             trkEVT.Value = Val(cmbEVT.Text)
