@@ -88,32 +88,32 @@ Public Class clsPAD
     Default Public ReadOnly Property [INPUT](ByVal intIDX As enmPAD) As Boolean
         Get                                   '入力状態(録っている程)
             Select Case intIDX
-                Case 0                        '左
+                Case enmPAD.左
                     Return typPAD.bolLFT
-                Case 1                        '上
+                Case enmPAD.上
                     Return typPAD.bolUP
-                Case 2                        '右
+                Case enmPAD.右
                     Return typPAD.bolRGT
-                Case 3                        '下
+                Case enmPAD.下
                     Return typPAD.bolDWN
-                Case 4                        '左上
+                Case enmPAD.左上
                     Return (typPAD.bolLFT And typPAD.bolUP)
-                Case 5                        '右上
+                Case enmPAD.右上
                     Return (typPAD.bolRGT And typPAD.bolUP)
-                Case 6                        '左下
+                Case enmPAD.左下
                     Return (typPAD.bolLFT And typPAD.bolDWN)
-                Case 7                        '右下
+                Case enmPAD.右下
                     Return (typPAD.bolRGT And typPAD.bolDWN)
-                Case 8                        'ボタン1
+                Case enmPAD.ボタン1
                     ' A button beyond the array reads as False.
                     If UBound(typPAD.bolBTN) >= 0 Then
                         Return typPAD.bolBTN(0)
                     End If
-                Case 9                        'ボタン2
+                Case enmPAD.ボタン2
                     If UBound(typPAD.bolBTN) >= 1 Then
                         Return typPAD.bolBTN(1)
                     End If
-                Case 10                       'ボタン3
+                Case enmPAD.ボタン3
                     If UBound(typPAD.bolBTN) >= 2 Then
                         Return typPAD.bolBTN(2)
                     End If

@@ -252,7 +252,7 @@ Public Class frmLD
         ReDim colEVT(typINF.intROW)
         For intIDX = 0 To typINF.intROW
             colEVT(intIDX) = New ArrayList
-            strKEY = typINF.strSAV(intIDX, 1)
+            strKEY = typINF.strSAV(intIDX, enm項目.シーン)
             If colSCN.Contains(strKEY) = True Then
                 colACT = colSCN(strKEY)
             Else
@@ -269,7 +269,7 @@ Public Class frmLD
         objMCI.MOVIE = frmSET.txtFLE.Text
         objMCI.OpenFile(frmMV, "MOV1", "BGM1")
         typINF.strSAV(typINF.intROW, typINF.intCOL) = objMCI.MAX
-        シーン移動(typINF.strSAV(0, 1))
+        シーン移動(typINF.strSAV(0, enm項目.シーン))
         tsm中断.Checked = False
         timCHK.Enabled = True
     End Sub
@@ -300,14 +300,14 @@ Public Class frmLD
     End Sub
 
     ''' <summary>
-    ''' Returns the first row whose column 1 equals strSCN, or -1 for an empty or unknown name.
+    ''' Returns the first row whose シーン column equals strSCN, or -1 for an empty or unknown name.
     ''' </summary>
     Private Function CHK_SCENE(ByVal strSCN As String) As Integer
         Dim intIDX As Integer
 
         If strSCN = "" Then Return -1
         For intIDX = 0 To typINF.intROW
-            If typINF.strSAV(intIDX, 1) = strSCN Then
+            If typINF.strSAV(intIDX, enm項目.シーン) = strSCN Then
                 Return intIDX
             End If
         Next
@@ -350,8 +350,8 @@ Public Class frmLD
             typPAD.bolINP(intIDX) = False
         Next
         シーン移動詳細(intSCN)
-        objMCI.PLAY(typINF.strSAV(intSCN, 2), _
-                    typINF.strSAV(intSCN, 4))
+        objMCI.PLAY(typINF.strSAV(intSCN, enm項目.開始), _
+                    typINF.strSAV(intSCN, enm項目.終了))
         Return True
     End Function
 

@@ -41,14 +41,14 @@ Public Class frmSET
         tabSET.SelectedIndex = 1
         Dim lstWRK As ListViewItem
         lstWRK = lstSAV.Items(intROW)
-        lblSCN.Text = lstWRK.SubItems(1).Text
+        lblSCN.Text = lstWRK.SubItems(enm項目.シーン).Text
         trkEVT.Minimum = 0
         ' The range is first widened to the whole movie so the scene start is a legal Value before
         ' the range is narrowed to the scene's own start and end.
         trkEVT.Maximum = objMCI(0).MAX
-        trkEVT.Value = Val(lstWRK.SubItems(2).Text)
-        trkEVT.Minimum = Val(lstWRK.SubItems(2).Text)
-        trkEVT.Maximum = Val(lstWRK.SubItems(4).Text)
+        trkEVT.Value = Val(lstWRK.SubItems(enm項目.開始).Text)
+        trkEVT.Minimum = Val(lstWRK.SubItems(enm項目.開始).Text)
+        trkEVT.Maximum = Val(lstWRK.SubItems(enm項目.終了).Text)
         lstWRK = Nothing
         ' colACT is the table stored in colSCN, not a copy. The removals below therefore drop
         ' out-of-range events from the saved scene as well.
@@ -173,7 +173,7 @@ Public Class frmSET
         If Not (項目確認(strVAL)) Then Exit Sub
         lstWRK = New ListViewItem
         With lstWRK
-            .SubItems(0).Text = strVAL(0)
+            .SubItems(enm項目.ソート).Text = strVAL(0)
             For intROW As Integer = 1 To 4
                 .SubItems.Add(strVAL(intROW))
             Next
@@ -188,7 +188,7 @@ Public Class frmSET
         Dim strKEY As String
         If intROW = -1 Then Exit Sub
         If Not (項目確認(strVAL, intROW)) Then Exit Sub
-        strKEY = lstSAV.Items(intROW).SubItems(1).Text
+        strKEY = lstSAV.Items(intROW).SubItems(enm項目.シーン).Text
         If colSCN.Contains(strKEY) Then
             colWRK = colSCN.Item(strKEY)
             colSCN.Remove(strKEY)
@@ -205,7 +205,7 @@ Public Class frmSET
         Dim intROW As Integer = Me.選択行(True)
         Dim strKEY As String
         If intROW = -1 Then Exit Sub
-        strKEY = lstSAV.Items(intROW).SubItems(1).Text
+        strKEY = lstSAV.Items(intROW).SubItems(enm項目.シーン).Text
         If colSCN.Contains(strKEY) Then colSCN.Remove(strKEY)
         lstSAV.Items.RemoveAt(intROW)
         リスト更新()
@@ -226,12 +226,12 @@ Public Class frmSET
         intROW = lstSAV.Items.Count - 1
         With lstSAV
             For intWRK As Integer = 0 To intROW
-                strVAL = .Items(intWRK).SubItems(1).Text
+                strVAL = .Items(intWRK).SubItems(enm項目.シーン).Text
                 cmbOVR.Items.Add(strVAL)
                 lstSCN.Items.Add(strVAL)
                 lstOK.Items.Add(strVAL)
                 lstNG.Items.Add(strVAL)
-                With .Items(intWRK).SubItems(4)
+                With .Items(intWRK).SubItems(enm項目.終了)
                     If intWRK = intROW Then
                         .Text = objMCI(0).MAX
                     Else
@@ -239,7 +239,7 @@ Public Class frmSET
                         ' ends at the movie length. For example, rows starting at 0 and 5000 give
                         ' the first row an end of 4999. This relies on the sorter above having
                         ' ordered rows by start.
-                        .Text = Val(lstSAV.Items(intWRK + 1).SubItems(2).Text) - 1
+                        .Text = Val(lstSAV.Items(intWRK + 1).SubItems(enm項目.開始).Text) - 1
                     End If
                 End With
             Next
@@ -267,7 +267,7 @@ Public Class frmSET
             With lstSAV.Items(intWRK)
                 If Not (intWRK = intROW) Then
                     ' A row clashes if it has the same name or the same start position.
-                    bolCHK = (.SubItems(1).Text = strVAL(1)) Or (.SubItems(2).Text = trkMOV.Value)
+                    bolCHK = (.SubItems(enm項目.シーン).Text = strVAL(1)) Or (.SubItems(enm項目.開始).Text = trkMOV.Value)
                 End If
             End With
             If bolCHK Then
@@ -541,10 +541,10 @@ Public Class frmSET
         Dim lstWRK As ListViewItem
         If intROW = -1 Then Exit Sub
         lstWRK = lstSAV.Items(intROW)
-        txtNAM.Text = lstWRK.SubItems(1).Text
+        txtNAM.Text = lstWRK.SubItems(enm項目.シーン).Text
         ' Setting the value also seeks the movie through trkMOV_ValueChanged.
-        trkMOV.Value = CDec(lstWRK.SubItems(2).Text)
-        cmbTYP.SelectedIndex = Val(lstWRK.SubItems(3).Text)
+        trkMOV.Value = CDec(lstWRK.SubItems(enm項目.開始).Text)
+        cmbTYP.SelectedIndex = Val(lstWRK.SubItems(enm項目.種類).Text)
         lstWRK = Nothing
     End Sub
 #Region "復元・保存"
@@ -582,9 +582,9 @@ Public Class frmSET
         For intWRK As Integer = 0 To lstSAV.Items.Count - 1
             With lstSAV.Items(intWRK)
                 strVAL = strVAL & "2" & vbTab
-                strVAL = strVAL & .SubItems(1).Text & vbTab
-                strVAL = strVAL & .SubItems(2).Text & vbTab
-                strVAL = strVAL & .SubItems(3).Text & vbCrLf
+                strVAL = strVAL & .SubItems(enm項目.シーン).Text & vbTab
+                strVAL = strVAL & .SubItems(enm項目.開始).Text & vbTab
+                strVAL = strVAL & .SubItems(enm項目.種類).Text & vbCrLf
             End With
         Next
         For intWRK As Integer = 0 To colSCN.Count - 1
