@@ -12,7 +12,7 @@ Public Class clsPAD
         ''' Field order and the fixed lengths 32, 32 and 260 must match the native JOYCAPS layout,
         ''' or the marshalled size and values go wrong.
         ''' </summary>
-        <System.Runtime.InteropServices.MarshalAs(UnmanagedType.ByValTStr, SIZECONST:=32)> Dim szPname As String ' product name (NULL terminated string)
+        <System.Runtime.InteropServices.MarshalAs(UnmanagedType.ByValTStr, SizeConst:=32)> Dim szPname As String ' product name (NULL terminated string)
         Dim wXmin As Integer             ' minimum x position value
         Dim wXmax As Integer             ' maximum x position value
         Dim wYmin As Integer             ' minimum y position value
@@ -32,8 +32,8 @@ Public Class clsPAD
         Dim wMaxAxes As Integer          ' maximum number of axes supported
         Dim wNumAxes As Integer          ' number of axes in use
         Dim wMaxButtons As Integer       ' maximum number of buttons supported
-        <System.Runtime.InteropServices.MarshalAs(UnmanagedType.ByValTStr, SIZECONST:=32)> Dim szRegKey As String ' registry key
-        <System.Runtime.InteropServices.MarshalAs(UnmanagedType.ByValTStr, SIZECONST:=260)> Dim szOEMVxD As String ' OEM specific data
+        <System.Runtime.InteropServices.MarshalAs(UnmanagedType.ByValTStr, SizeConst:=32)> Dim szRegKey As String ' registry key
+        <System.Runtime.InteropServices.MarshalAs(UnmanagedType.ByValTStr, SizeConst:=260)> Dim szOEMVxD As String ' OEM specific data
     End Structure
     ''' <summary>
     ''' Field order must match the native JOYINFO layout.

@@ -452,7 +452,7 @@ Public Class frmSET
     ''' Produces "type,cmd,hold,time,scenes1,scenes2,left|top|width|height,image", where the scene
     ''' lists are joined with "|". For example: "1,0,False,0,シーン2,,10|20|66|62,".
     ''' </summary>
-    Private Function イベント設定(ByVal intTYP As Integer, ByVal intCMD As String, ByVal bolCMD As Boolean, ByVal intTIM As Integer, ByVal strSCN1 As String, ByVal strSCN2 As String, ByVal strPIC As String) As String
+    Private Function イベント設定(ByVal intTYP As Integer, ByVal intCMD As Integer, ByVal bolCMD As Boolean, ByVal intTIM As Integer, ByVal strSCN1 As String, ByVal strSCN2 As String, ByVal strPIC As String) As String
         Dim strVAL(20) As String
         strVAL(0) = intTYP : strVAL(1) = ","
         strVAL(2) = intCMD : strVAL(3) = ","
